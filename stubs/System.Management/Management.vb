@@ -16,8 +16,9 @@ Public Class ManagementObjectSearcher
     Public Function [Get]() As List(Of ManagementObject)
         Dim instances As New List(Of ManagementObject)
         Dim repository = Environment.GetEnvironmentVariable("WMI_REPOSITORY")
-        If repository Is Nothing OrElse Not File.Exists(Path.Combine(repository, className & ".txt")) Then Return instances
-        Dim text = File.ReadAllText(Path.Combine(repository, className & ".txt")).Replace(vbCr, "")
+        Dim classFile = Path.Combine(If(repository, ""), className & ".txt")
+        If repository Is Nothing OrElse Not File.Exists(classFile) Then Return instances
+        Dim text = File.ReadAllText(classFile).Replace(vbCr, "")
         For Each paragraph In Regex.Split(text, "\n\s*\n")
             If paragraph.Trim() <> "" Then instances.Add(New ManagementObject(paragraph))
         Next
