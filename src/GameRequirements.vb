@@ -43,12 +43,13 @@ Public Class GameRequirements
         Dim request As HttpWebRequest = HttpWebRequest.Create(url)
         request.Method = WebRequestMethods.Http.Get
         Dim result As HttpWebResponse = request.GetResponse
-
-        Dim reader As New StreamReader(result.GetResponseStream)
-        getHtml = String.Empty
-        getHtml = reader.ReadToEnd
-
-        result.Close()
+        Try
+            Dim reader As New StreamReader(result.GetResponseStream)
+            getHtml = String.Empty
+            getHtml = reader.ReadToEnd
+        Finally
+            result.Close()
+        End Try
     End Function
 
     Shared Function Requirement(ByVal GameTitle As String, ByVal ReqType As Type) As String
