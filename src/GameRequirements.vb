@@ -45,7 +45,6 @@ Public Class GameRequirements
         Dim result As HttpWebResponse = request.GetResponse
         Try
             Dim reader As New StreamReader(result.GetResponseStream)
-            getHtml = String.Empty
             getHtml = reader.ReadToEnd
         Finally
             result.Close()
