@@ -17,18 +17,15 @@ Public Class PCRequirements
     Function Requirement(ByVal ReqType As Type, Optional ByVal DriveIndex As Integer = 0) As String
         Dim str As String
         Dim myinfo As New Microsoft.VisualBasic.Devices.ComputerInfo
-        Dim processor As String
         Dim search As New ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_VideoController")
         Dim scProcessor As New ManagementObjectSearcher("SELECT * FROM Win32_Processor")
-        Dim ManageObj, ManageObj2 As String
         Try
             If ReqType = Type.OS Then
                 str = myinfo.OSFullName
             ElseIf ReqType = Type.Processor Then
                 ' With several processors, the name of the last one returned is kept.
                 For Each obj As ManagementObject In scProcessor.Get()
-                    processor = obj.GetPropertyValue("Name").ToString()
-                    str = LTrim(processor)
+                    str = LTrim(obj.GetPropertyValue("Name").ToString())
                 Next
             ElseIf ReqType = Type.Memory Then
                 ' Example: 8589934592 bytes / 1024 / 1024 / 1024 = 8, shown as "8589934592 Bytes
@@ -39,13 +36,11 @@ Public Class PCRequirements
             ElseIf ReqType = Type.VideoMemory Then
                 ' With several adapters, only the last adapter's value is kept.
                 For Each obj As ManagementObject In search.Get()
-                    ManageObj = obj.GetPropertyValue("AdapterRAM").ToString()
-                    str = ManageObj & " Bytes" & " (" & Math.Round(Val(obj.GetPropertyValue("AdapterRAM").ToString) / 1024 / 1024 / 1024, 2) & " GB" & ")"
+                    str = obj.GetPropertyValue("AdapterRAM").ToString() & " Bytes" & " (" & Math.Round(Val(obj.GetPropertyValue("AdapterRAM").ToString) / 1024 / 1024 / 1024, 2) & " GB" & ")"
                 Next
             ElseIf ReqType = Type.VideoCard Then
                 For Each obj As ManagementObject In search.Get()
-                    ManageObj2 = obj.GetPropertyValue("Name").ToString()
-                    str = ManageObj2
+                    str = obj.GetPropertyValue("Name").ToString()
                 Next
             End If
         Catch ex As Exception
