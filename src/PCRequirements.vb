@@ -32,7 +32,7 @@ Public Class PCRequirements
                 ' (8 GB)".
                 str = myinfo.TotalPhysicalMemory & " Bytes" & " (" & Math.Round(Val(myinfo.TotalPhysicalMemory) / 1024 / 1024 / 1024, 2) & " GB" & ")"
             ElseIf ReqType = Type.HardDrive Then
-                str = Math.Round(CDbl(My.Computer.FileSystem.Drives(DriveIndex).AvailableFreeSpace) / 1024 / 1024 / 1024, 2) & " GB Free Of " & Math.Round(CDbl(My.Computer.FileSystem.Drives(DriveIndex).TotalSize) / 1024 / 1024 / 1024, 2) & " GB"
+                str = Math.Round(My.Computer.FileSystem.Drives(DriveIndex).AvailableFreeSpace / 1024 / 1024 / 1024, 2) & " GB Free Of " & Math.Round(My.Computer.FileSystem.Drives(DriveIndex).TotalSize / 1024 / 1024 / 1024, 2) & " GB"
             ElseIf ReqType = Type.VideoMemory Then
                 ' With several adapters, only the last adapter's value is kept.
                 For Each obj As ManagementObject In search.Get()
